@@ -97,13 +97,12 @@ Public Class Form1
             Next
             If sarasas.Count > 0 Then
                 Dim p
-                For Each p In sarasas
+                For Each p In sarasas.Cast(Of Zodelis).OrderByDescending(Function(z) z.density)
                     ' The "P" format multiplies by 100, so 1.5 becomes 0.015 and is shown as
                     ' 1.50%.
                     Dim row As String() = New String(2) {p.zodis, p.repetition, Format(p.density / 100, "P")}
                     DataGridView1.Rows.Add(row)
                 Next
-                DataGridView1.Sort(DataGridView1.Columns(2), System.ComponentModel.ListSortDirection.Descending)
             End If
 
         End If
@@ -173,7 +172,7 @@ Public Class Form1
             MsgBox("Navigation canceled")
             Return
         End If
-        RichTextBox1.Text = WebBrowser1.DocumentText
+        RichTextBox1.Text = StripTags(WebBrowser1.DocumentText)
         doProceed(sender, e)
         Button1.Enabled = True
         Label2.Visible = False
