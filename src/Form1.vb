@@ -159,13 +159,13 @@ Public Class Form1
 
         ' DoEvents keeps the form responsive and lets Timer1 tick. After Interval ms, the tick
         ' handler stops the browser and sets cancelNavigation.
-        While isWebBrowserLoadCompleted
+        While isWebBrowserLoadCompleted And Not cancelNavigation
             My.Application.DoEvents()
             isWebBrowserLoadCompleted = WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
         End While
 
-        ' Shows the address actually loaded, which may differ from the one entered.
-        TextBox2.Text = WebBrowser1.Url.ToString()
+        ' Shows the address actually loaded, if any, which may differ from the one entered.
+        If WebBrowser1.Url IsNot Nothing Then TextBox2.Text = WebBrowser1.Url.ToString()
         Timer1.Enabled = False
         Timer1.Stop()
         If cancelNavigation = True Then

@@ -68,4 +68,24 @@ Public Class Form1Tests
         Assert.Equal({"blue", "Red"}, Rows().Skip(1).Select(Function(r) r.Split("|"c)(0)).OrderBy(Function(w) w))
         Assert.Equal("Words: 4", form.Label4.Text)
     End Sub
+
+    <Fact>
+    Public Sub GoGivesUpOnAPageThatDoesNotAnswer()
+        Dim server = New Sockets.TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        Dim address = "127.0.0.1:" & CType(server.LocalEndpoint, IPEndPoint).Port & "/"
+        ' Answers each message box that the time-out shows.
+        Dim answer As New Timer() With {.Interval = 100, .Enabled = True}
+        AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList().ForEach(Sub(f) f.Close())
+        form.Show()
+        form.Timer1.Interval = 500
+        form.TextBox2.Text = address
+        form.Button1.PerformClick()
+        answer.Stop()
+        server.Stop()
+
+        Assert.Equal(address, form.TextBox2.Text)
+        Assert.True(form.Button1.Enabled)
+        Assert.Empty(Rows())
+    End Sub
 End Class
