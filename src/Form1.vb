@@ -11,7 +11,7 @@ Public Class Form1
         Dim i As Integer
         Dim j As Integer = 0
         Dim ignoruoti As Boolean
-        Dim kukuP As Zodelis
+        Dim zodzioIrasas As Zodelis
         Dim sarasas As New Collection
         Dim kiekvienasZodis As String
 
@@ -73,23 +73,23 @@ Public Class Form1
                     ignoruoti = False
                 End If
                 If ignoruoti = False Then
-                    kukuP = New Zodelis()
+                    zodzioIrasas = New Zodelis()
 
                     ' Collection keys compare without regard to case, so "The" and "the" share one
                     ' entry under the spelling seen first.
                     If sarasas.Contains(kiekvienasZodis) Then
-                        kukuP = sarasas(kiekvienasZodis)
+                        zodzioIrasas = sarasas(kiekvienasZodis)
                         sarasas.Remove(kiekvienasZodis)
-                        kukuP.repetition = 1 + kukuP.repetition
+                        zodzioIrasas.repetition = 1 + zodzioIrasas.repetition
                         ' The share is taken of all words, stop words included. For example, 3 of
                         ' 200 words gives 1.5.
-                        kukuP.density = (kukuP.repetition * 100) / zodziuSk
+                        zodzioIrasas.density = (zodzioIrasas.repetition * 100) / zodziuSk
                     Else
-                        kukuP.zodis = kiekvienasZodis
-                        kukuP.repetition = 1
-                        kukuP.density = 100 / zodziuSk
+                        zodzioIrasas.zodis = kiekvienasZodis
+                        zodzioIrasas.repetition = 1
+                        zodzioIrasas.density = 100 / zodziuSk
                     End If
-                    sarasas.Add(kukuP, kiekvienasZodis, Nothing, Nothing)
+                    sarasas.Add(zodzioIrasas, kiekvienasZodis, Nothing, Nothing)
                 Else
                     ' Counts each skipped occurrence, not each distinct stop word.
                     j = j + 1
