@@ -143,7 +143,7 @@ Public Class Form1
             url = "http://" + url
         End If
 
-        Dim isWebBrowserLoadCompleted As Boolean
+        Dim isWebBrowserLoading As Boolean
         Try
             WebBrowser1.Navigate(New Uri(url))
         Catch ex As System.UriFormatException
@@ -151,17 +151,16 @@ Public Class Form1
             Label2.Visible = False
             Return
         End Try
-        ' This is True while the page is still loading.
-        isWebBrowserLoadCompleted = WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
+        isWebBrowserLoading = WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
         Timer1.Enabled = True
         Timer1.Start()
         cancelNavigation = False
 
         ' DoEvents keeps the form responsive and lets Timer1 tick. After Interval ms, the tick
         ' handler stops the browser and sets cancelNavigation.
-        While isWebBrowserLoadCompleted And Not cancelNavigation
+        While isWebBrowserLoading And Not cancelNavigation
             My.Application.DoEvents()
-            isWebBrowserLoadCompleted = WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
+            isWebBrowserLoading = WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
         End While
 
         ' Shows the address actually loaded, if any, which may differ from the one entered.
