@@ -186,8 +186,8 @@ Public Class Form1
 
         ' Clean up the output.
         s = s.Replace("&nbsp;", " ")
-        s = s.Replace(ChrW(13), " ")
-        s = s.Replace(ChrW(10), " ")
+        s = s.Replace(vbCr, " ")
+        s = s.Replace(vbLf, " ")
         While s.IndexOf("  ") >= 0
             s = s.Replace("  ", " ")
         End While
